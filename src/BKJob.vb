@@ -450,7 +450,7 @@ Partial Public Class BKJob
         ' CurrentDate is built from whole-second parts, so it carries no milliseconds. RunningTime
         ' below is built the same way, so the difference comes out in whole seconds. Every pair in
         ' this run shares this stamp.
-        CurrentDate = CStr(Year(Now())) & "-" & CStr(Month(Now())) & "-" & CStr(Day(Now())) & " " & CStr(Hour(Now())) & ":" & CStr(Minute(Now())) & ":" & CStr(Second(Now()))
+        CurrentDate = CStr(Year(Now())) & "-" & CStr(Month(Now())) & "-" & CStr(DateAndTime.Day(Now())) & " " & CStr(Hour(Now())) & ":" & CStr(Minute(Now())) & ":" & CStr(Second(Now()))
         WriteLog("Executing job " & Name & " " & Now())
         Status = "Working"
         MainFormRef.UpdateStatus(Me)
@@ -527,7 +527,7 @@ Partial Public Class BKJob
                 Exit For
             End If
         Next
-        RunningTime = CDate(CStr(Year(Now())) & "-" & CStr(Month(Now())) & "-" & CStr(Day(Now())) & " " & CStr(Hour(Now())) & ":" & CStr(Minute(Now())) & ":" & CStr(Second(Now()))) - CurrentDate
+        RunningTime = CDate(CStr(Year(Now())) & "-" & CStr(Month(Now())) & "-" & CStr(DateAndTime.Day(Now())) & " " & CStr(Hour(Now())) & ":" & CStr(Minute(Now())) & ":" & CStr(Second(Now()))) - CurrentDate
         LastExecution = CurrentDate
         ' The counters cover every pair of this run. They are reset after being reported below.
         If CopyErrors = 0 And VerifyErrors = 0 Then
@@ -613,20 +613,21 @@ Partial Public Class BKJob
                 For Each Filename In FileIO.FileSystem.GetFiles(CurrentFolderList(currentfolder))
                     Try
                         ' Filters see only the file name, because the current folder path and its
-                        ' backslash are stripped first. A file is skipped if it is hidden and
+                        ' separator are stripped first. A file is skipped if it is hidden and
                         ' hidden files are off, if it matches an exclusion, or if an inclusion
                         ' list exists and it matches none.
-                        If ((FileIO.FileSystem.GetFileInfo(Filename).Attributes And IO.FileAttributes.Hidden) = IO.FileAttributes.Hidden And IncludeHiddenFiles = False) Or ListOpt(ExclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + "\", "")) = True Or ListOpt2(InclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + "\", "")) = False Then
+                        If ((FileIO.FileSystem.GetFileInfo(Filename).Attributes And IO.FileAttributes.Hidden) = IO.FileAttributes.Hidden And IncludeHiddenFiles = False) Or ListOpt(ExclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = True Or ListOpt2(InclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = False Then
                             Status = "File " & Filename & " exclude because of filters."
                             MainFormRef.UpdateStatus(Me)
                             Application.DoEvents()
                             Continue For
                         End If
                         ' A source folder maps to its destination by swapping the source prefix,
-                        ' with each side given exactly one trailing backslash. Example:
-                        ' sourcefolder C:\Data and originalsource E:\Bk turn C:\Data\Docs into
-                        ' E:\Bk\Docs. The match is case-sensitive (CompareMethod.Binary).
-                        Dim actualdestination As String = Replace(CurrentFolderList(currentfolder), sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = "\", "", "\"), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = "\", "", "\"), 1, -1, CompareMethod.Binary)
+                        ' with each side given exactly one trailing separator. Example:
+                        ' sourcefolder C:\Data and originalsource E:\Bk turn C:\Data\Docs\ into
+                        ' E:\Bk\Docs\, and the root C:\Data\ into E:\Bk\. The match is
+                        ' case-sensitive (CompareMethod.Binary).
+                        Dim actualdestination As String = Replace(CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), 1, -1, CompareMethod.Binary)
                         ' This uses the same precedence as in Execute: (missing And Not
                         ' single-file zip) Or single-file zip. A new destination folder also takes
                         ' the attributes of the folder it mirrors.
@@ -641,7 +642,7 @@ Partial Public Class BKJob
                             Dim finfo1 As IO.FileInfo = FileIO.FileSystem.GetFileInfo(Filename)
                             ' The file path gets the same prefix swap: C:\Data\Docs\a.txt becomes
                             ' E:\Bk\Docs\a.txt.
-                            Dim newdestination As String = Replace(Filename, sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = "\", "", "\"), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = "\", "", "\"), 1, -1, CompareMethod.Binary)
+                            Dim newdestination As String = Replace(Filename, sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), 1, -1, CompareMethod.Binary)
                             Dim fileexistsindestination As Boolean = FileIO.FileSystem.FileExists(newdestination)
                             ' A shortage of space sets Aborting, which ends the job instead of
                             ' skipping only this file.
@@ -830,7 +831,7 @@ Partial Public Class BKJob
                                             End If
                                             ' Every file of the pair goes into one bk.zip at the
                                             ' root of the backup folder.
-                                            ZipAddFile(Filename, originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = "\", "", "\") + "bk.zip")
+                                            ZipAddFile(Filename, originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar) + "bk.zip")
                                         Catch ex As Exception
                                             WriteLog(ex.Message)
                                             CopyErrors += 1
@@ -846,7 +847,7 @@ Partial Public Class BKJob
                                         WriteLog("Compressing file " & Filename)
                                         ' Each file gets its own archive beside its destination
                                         ' path, so a.txt becomes a.txt.zip.
-                                        ZipAddFile(Filename, Replace(Filename, sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = "\", "", "\"), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = "\", "", "\"), 1, -1, CompareMethod.Binary) & ".zip")
+                                        ZipAddFile(Filename, Replace(Filename, sourcefolder + IIf(Microsoft.VisualBasic.Right(sourcefolder, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), originalsource + IIf(Microsoft.VisualBasic.Right(originalsource, 1) = IO.Path.DirectorySeparatorChar, "", IO.Path.DirectorySeparatorChar), 1, -1, CompareMethod.Binary) & ".zip")
                                     End If
                                 ' Compression with a synchronize job stops the whole job.
                                 Case Else

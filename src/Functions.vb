@@ -187,7 +187,7 @@ Module Functions
         Dim temppath As String = System.IO.Path.GetTempPath
         ' The temp name is a random number followed by the target's file name, e.g.
         ' 4821733report.doc in the temp folder.
-        Dim tempfile As String = temppath & CType(Int(Rnd() * 10000000), String) & Microsoft.VisualBasic.Right(Target, Len(Target) - InStrRev(Target, "\"))
+        Dim tempfile As String = temppath & CType(Int(Rnd() * 10000000), String) & Microsoft.VisualBasic.Right(Target, Len(Target) - InStrRev(Target, IO.Path.DirectorySeparatorChar))
 
 
         Try

@@ -271,7 +271,7 @@ Public Class MainForm
 
         For Each file In FileSystem.GetFiles(ImagesPath)
             If Strings.Right(file.ToUpper, 3) = "PNG" Then
-                Me.Images.Images.Add(Replace(Strings.Left(file, InStrRev(file, ".") - 1), ImagesPath + "\", ""), Image.FromFile(file))
+                Me.Images.Images.Add(IO.Path.GetFileNameWithoutExtension(file), Image.FromFile(file))
             End If
         Next
         For Each item In Me.ToolStrip1.Items
@@ -494,8 +494,8 @@ Public Class MainForm
                 j.SaveToFile(True, False)
             End If
 
-            ' count is not reset before this or the later repeat blocks. It carries on from any
-            ' block already run in this call.
+            ' Each repeat block counts its own steps from the start, so count is reset to 0 before
+            ' each of them.
             If j.JobSchedule.EveryMonth Then
                 ' Steps the start date forward one month at a time until it reaches the current
                 ' minute. The candidate uses Now.Second while executiontime has 0 seconds. So a
@@ -518,6 +518,7 @@ Public Class MainForm
             End If
 
             If j.JobSchedule.EveryWeek Then
+                count = 0
                 While DateAdd(DateInterval.Day, count * 7, CDate(myschedule.StartDate.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second)) < executiontime
                     count += 1
                 End While
@@ -532,10 +533,11 @@ Public Class MainForm
             End If
 
             If j.JobSchedule.EveryDay Then
+                count = 0
                 While DateAdd(DateInterval.Day, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second)) < executiontime
                     count += 1
                 End While
-                Dim scheduledexecution As Date = DateAdd(DateInterval.Hour, count, CDate(executiontime.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
+                Dim scheduledexecution As Date = DateAdd(DateInterval.Day, count, CDate(executiontime.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
 
 
                 ' The daily check compares only hour and minute, not the date.
@@ -545,6 +547,7 @@ Public Class MainForm
                 End If
             End If
             If j.JobSchedule.EveryHour Then
+                count = 0
                 While DateAdd(DateInterval.Hour, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second)) < executiontime
                     count += 1
                 End While
@@ -646,6 +649,26 @@ Public Class MainForm
         Try
             inp = File.ReadAllText(CurrentFile, Encoding.Default)
             StartBKWhenWindowsStartsToolStripMenuItem.Checked = GetParameter(inp, "StartUp")
+        Catch ex As Exception
+
+        End Try
+    End Function
+    ''' <summary>
+    ''' Writes StartUp for ReadConfig, and sets or removes BK's value under the current user's Run
+    ''' key, so that Windows starts BK in the tray (/T) and runs its start-up jobs (/Q).
+    ''' </summary>
+    Private Function SaveConfig(Optional ByVal CurrentFile As String = "")
+        If CurrentFile = "" Then CurrentFile = ConfigFile
+        Dim startup As Boolean = StartBKWhenWindowsStartsToolStripMenuItem.Checked
+        Try
+            File.WriteAllText(CurrentFile, "StartUp=" & startup & vbNewLine, Encoding.Default)
+            Dim run As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            If startup Then
+                run.SetValue("BK", Chr(34) & Application.ExecutablePath & Chr(34) & " /T /Q")
+            Else
+                run.DeleteValue("BK", False)
+            End If
+            run.Close()
         Catch ex As Exception
 
         End Try

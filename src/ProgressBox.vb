@@ -1,0 +1,3 @@
+Public Class ProgressBox
+
+End Class
