@@ -871,6 +871,7 @@ Partial Public Class BKJob
                         Status = "Job stopped as requested because of errors."
                         MainFormRef.UpdateStatus(Me)
                         WriteLog("Job stopped as requested because of errors.")
+                        exitsub = True
                         Exit For
                     End If
                 Next

@@ -95,12 +95,13 @@ Module Helpers
     End Function
 
     ''' <summary>
-    ''' Writes Jobs\name.job as SaveToFile does, one pair from src to dst, with extra Key=Value lines.
+    ''' Writes Jobs\name.job as SaveToFile does, one pair from src to dst. The extra Key=Value lines
+    ''' come first, so they win over the defaults (GetParameter reads the first match).
     ''' </summary>
     Sub WriteJob(ByVal name As String, ByVal type As String, ByVal src As String, ByVal dst As String, ByVal ParamArray extra() As String)
-        Dim lines As New List(Of String) From {"Name=" & name, "Description=" & name & " job", "JobType=" & type,
-            "SyncRemoveMissingFiles=False", "Source1=" & src, "Destination1=" & dst, "StartDate=" & Today}
-        lines.AddRange(extra)
+        Dim lines As New List(Of String)(extra)
+        lines.AddRange({"Name=" & name, "Description=" & name & " job", "JobType=" & type,
+            "SyncRemoveMissingFiles=False", "Source1=" & src, "Destination1=" & dst, "StartDate=" & Today})
         File.WriteAllText(Path.Combine(JobsPath, name & ".job"), String.Join(vbCrLf, lines) & vbCrLf)
     End Sub
 
