@@ -7,7 +7,7 @@ Imports System.Text
 Imports System.Runtime.InteropServices
 Public Class MainForm
 
-    Public ConfigFile As String = Application.StartupPath & "config.ini"
+    Public ConfigFile As String = Application.StartupPath & "\config.ini"
     Public JobsPath = Application.StartupPath & "\Jobs"
     Public ImagesPath = Application.StartupPath & "\Images"
     Public Jobs As New Collection()
