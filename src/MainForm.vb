@@ -444,9 +444,10 @@ Public Class MainForm
         UpdateButton()
     End Sub
 
-    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub MainForm_Paint(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Paint, Me.Shown
         ' Setting Visible to False in Load does not keep the main form hidden once it is shown. It
-        ' is hidden at its first paint, and the flag is cleared so later paints leave it visible.
+        ' is hidden when it is first shown (or painted), and the flag is cleared so later paints
+        ' leave it visible.
         If HidetoTray Then
             Me.Hide()
             HidetoTray = False

@@ -69,13 +69,15 @@ Module Helpers
     End Sub
 
     ''' <summary>
-    ''' BK's start: My.Application creates the main form, which is shown and so loaded.
+    ''' BK's start: My.Application creates the main form, which is shown and so loaded. With
+    ''' hideToTray, HidetoTray is set as MainForm_Load sets it for /T.
     ''' </summary>
-    Function StartBK() As MainForm
+    Function StartBK(Optional ByVal hideToTray As Boolean = False) As MainForm
         Dim app = BK.My.MyProject.Application
         Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
         app.GetType().GetMethod("OnCreateMainForm", flags).Invoke(app, Nothing)
         Dim main As MainForm = app.GetType().GetProperty("MainForm", flags).GetValue(app)
+        main.HidetoTray = hideToTray
         main.Show()
         Application.DoEvents()
         Return main

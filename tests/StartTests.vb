@@ -17,6 +17,21 @@ Public Class StartTests
     End Sub
 
     ''' <summary>
+    ''' /T starts BK in the tray: the main window is hidden once shown, and Show brings it back.
+    ''' </summary>
+    <Fact>
+    Public Sub StartInTrayHidesTheMainWindow()
+        OnNewThread(Sub()
+                        Dim main = StartBK(hideToTray:=True)
+                        Pump(Function() False, 1)
+                        Assert.False(main.Visible)
+                        main.ShowToolStripMenuItem1.PerformClick()
+                        Pump(Function() False, 1)
+                        Assert.True(main.Visible)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' BK.exe /T /Q, as the Run value starts it, runs the jobs flagged "When the computer starts".
     ''' </summary>
     <Fact>
