@@ -547,6 +547,8 @@ Partial Public Class BKJob
         Progress = 0
         Status = "Idle"
         MainFormRef.UpdateStatus(Me)
+        ' Exit disposes the main form while a running job unwinds; the program ends once it has.
+        If MainFormRef.IsDisposed Then End
 
     End Sub
     ' Copy all files from sourcefolder to destinationfolder avoiding excluded files/dir.

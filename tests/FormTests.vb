@@ -133,6 +133,24 @@ Public Class FormTests
     End Sub
 
     ''' <summary>
+    ''' Exit asks first: No keeps the main window open, Yes stops the jobs and disposes it.
+    ''' </summary>
+    <Fact>
+    Public Sub ExitClosesTheMainWindowOnlyWhenConfirmed()
+        OnNewThread(Sub()
+                        Dim main = StartBK()
+                        main.ExitApplication.PerformClick()
+                        Assert.False(main.IsDisposed)
+                        Assert.True(main.Visible)
+                    End Sub, "No")
+        OnNewThread(Sub()
+                        Dim main = StartBK()
+                        main.ExitApplication.PerformClick()
+                        Assert.True(main.IsDisposed)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The Settings toggle writes StartUp for the next start and sets, then removes, the Run value.
     ''' </summary>
     <Fact>

@@ -22,9 +22,10 @@ Module Helpers
 
     ''' <summary>
     ''' Runs a test on a thread of its own: BK's default form instances are kept per thread, so
-    ''' each test starts with new ones. Every message box that opens is answered Yes (or OK).
+    ''' each test starts with new ones. Every message box that opens is answered with reply (or OK).
     ''' </summary>
-    Sub OnNewThread(ByVal body As Action)
+    Sub OnNewThread(ByVal body As Action, Optional ByVal reply As String = "Yes")
+        MessageBoxAnswer = reply
         Directory.CreateDirectory(JobsPath)
         For Each f In Directory.GetFiles(JobsPath)
             File.Delete(f)
@@ -37,7 +38,7 @@ Module Helpers
         Dim failure As Exception = Nothing
         Dim t As New Thread(Sub()
                                 Dim answer As New Windows.Forms.Timer With {.Interval = 50}
-                                AddHandler answer.Tick, AddressOf AnswerYes
+                                AddHandler answer.Tick, AddressOf AnswerMessageBox
                                 answer.Start()
                                 Try
                                     body()
@@ -55,11 +56,13 @@ Module Helpers
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
-    Private Sub AnswerYes(ByVal sender As Object, ByVal e As EventArgs)
+    Private MessageBoxAnswer As String
+
+    Private Sub AnswerMessageBox(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms
             If f.GetType().Name = "MessageBoxForm" Then
                 For Each c As Control In f.Controls
-                    If TypeOf c Is Button AndAlso (c.Text.Replace("&", "") = "Yes" Or c.Text.Replace("&", "") = "OK") Then
+                    If TypeOf c Is Button AndAlso (c.Text.Replace("&", "") = MessageBoxAnswer Or c.Text.Replace("&", "") = "OK") Then
                         CType(c, Button).PerformClick()
                         Exit Sub
                     End If
