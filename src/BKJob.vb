@@ -264,7 +264,7 @@ Partial Public Class BKJob
             ' pairs twice.
             sources.Clear()
             destinations.Clear()
-            Dim config As String = IO.File.ReadAllText(Filename, Encoding.Default)
+            Dim config As String = IO.File.ReadAllText(Filename, Encoding.UTF8)
             CreatedDate = GetParameter(config, "Created")
             ' A missing or empty value falls back to 2001-01-01 01:01:01, which the Date
             ' assignment then converts.
@@ -500,6 +500,7 @@ Partial Public Class BKJob
                         WriteLog("Volume Shadow Copy:" & ex.Message)
                         Status = "Volume Shadow Copy:" & ex.Message
                     End Try
+                    ShadowPath = ""
                 End If
             End If
             ' Synchronize runs two passes per pair: source to destination, then destination back
@@ -648,7 +649,7 @@ Partial Public Class BKJob
                             Dim fileexistsindestination As Boolean = FileIO.FileSystem.FileExists(newdestination)
                             ' A shortage of space sets Aborting, which ends the job instead of
                             ' skipping only this file.
-                            If FileIO.FileSystem.GetDriveInfo(FileIO.FileSystem.GetDirectoryInfo(sourcefolder).Root.ToString()).AvailableFreeSpace < finfo1.Length Then
+                            If FileIO.FileSystem.GetDriveInfo(FileIO.FileSystem.GetDirectoryInfo(originalsource).Root.ToString()).AvailableFreeSpace < finfo1.Length Then
                                 Status = "Not enough free space on destination folder."
                                 MainFormRef.UpdateStatus(Me)
                                 If ThrowIOErrors = False Then
@@ -874,6 +875,7 @@ Partial Public Class BKJob
                         MainFormRef.UpdateStatus(Me)
                         WriteLog("Job stopped as requested because of errors.")
                         exitsub = True
+                        Aborting = True
                         Exit For
                     End If
                 Next
@@ -882,10 +884,11 @@ Partial Public Class BKJob
                 Progress = 100 / CurrentFolderList.Count * currentfolder
             Catch ex As Exception
                 WriteLog(ex.Message)
+                Me.CopyErrors += 1
             End Try
             If exitsub = True Then Exit For
         Next
-        If Aborting = True Then
+        If Aborting = True And exitsub = False Then
             WriteLog("Job stopped by user.")
         End If
     End Sub

@@ -47,7 +47,7 @@ Module Functions
         zipStream.Dispose()
         ms.Position = 0
 
-        ReDim result(CInt(ms.Length))
+        ReDim result(CInt(ms.Length) - 1)
         ms.Read(result, 0, result.Length)
         ms.Dispose()
 
@@ -78,11 +78,14 @@ Module Functions
         If fi.Length > 1024 * 1024 Then BufferSize = 10240 * 1024
 
         Dim zip As New ZipFile(zipfile)
-        zip.BufferSize = BufferSize
-        zip.BeginUpdate()
-        zip.Add(file)
-        zip.CommitUpdate()
-        zip.Close()
+        Try
+            zip.BufferSize = BufferSize
+            zip.BeginUpdate()
+            zip.Add(file)
+            zip.CommitUpdate()
+        Finally
+            zip.Close()
+        End Try
 
     End Function
 
@@ -120,7 +123,7 @@ Module Functions
             Try
                 Select Case method
                     Case 1
-                        If Not MyCopyFile(SourceFile, DestFile) Then Throw New Exception
+                        If Not MyCopyFile(SourceFile, DestFile, 0, overwrite) Then Throw New Exception
                         result = True
                         ok = False
                     Case 2
@@ -170,9 +173,10 @@ Module Functions
 
     ''' <summary>
     ''' BufferSize 0 means it is sized from the source. The copy goes to a temp file that is then
-    ''' moved over Target, so Target is replaced only after the whole source has been read.
+    ''' moved over Target, so Target is replaced only after the whole source has been read, and
+    ''' only with overwrite: otherwise an existing Target makes the move, and the copy, fail.
     ''' </summary>
-    Public Function MyCopyFile(ByVal Source As String, ByVal Target As String, Optional ByVal BufferSize As Long = 0) As Boolean
+    Public Function MyCopyFile(ByVal Source As String, ByVal Target As String, Optional ByVal BufferSize As Long = 0, Optional ByVal overwrite As Boolean = True) As Boolean
 
         If BufferSize = 0 Then
             Dim filesize As Long = FileIO.FileSystem.GetFileInfo(Source).Length
@@ -190,8 +194,8 @@ Module Functions
         Dim tempfile As String = temppath & CType(Int(Rnd() * 10000000), String) & Microsoft.VisualBasic.Right(Target, Len(Target) - InStrRev(Target, IO.Path.DirectorySeparatorChar))
 
 
+        Dim ReadStream As FileStream, WriteStream As FileStream
         Try
-            Dim ReadStream As FileStream, WriteStream As FileStream
             Dim ByteBuffer() As Byte
             Dim BytesRead As Long
             Dim TotalBytesRead As Long
@@ -214,7 +218,7 @@ Module Functions
                     Exit Do
                 End If
                 BytesRead = ReadStream.Read(ByteBuffer, 0, CInt(BufferSize))
-                WriteStream.Write(ByteBuffer, 0, CInt(BufferSize))
+                WriteStream.Write(ByteBuffer, 0, CInt(BytesRead))
                 TotalBytesRead = TotalBytesRead + BytesRead
                 System.Windows.Forms.Application.DoEvents()
             Loop
@@ -222,11 +226,13 @@ Module Functions
             ReadStream.Close()
             WriteStream.Close()
 
-            Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(tempfile, Target, True)
+            Microsoft.VisualBasic.FileIO.FileSystem.MoveFile(tempfile, Target, overwrite)
 
             MyCopyFile = True
 
         Catch ex As Exception
+            If ReadStream IsNot Nothing Then ReadStream.Close()
+            If WriteStream IsNot Nothing Then WriteStream.Close()
             Return False
         Finally
             ' A successful move leaves no temp file, so this only removes leftovers from a failed
@@ -322,8 +328,8 @@ Module Functions
         process1.StartInfo.RedirectStandardOutput = True
         process1.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         process1.Start()
-        process1.WaitForExit()
         Dim pout As String = process1.StandardOutput.ReadToEnd
+        process1.WaitForExit()
         ' Keeps the text from the last \\?\ in the listing to the end of that line, which is the
         ' last listed shadow copy, e.g. \\?\GLOBALROOT\Device\HarddiskVolumeShadowCopy3.
         Dim sc As String = Right(pout, pout.Length - InStrRev(pout, "\\?\") + 1)
@@ -340,8 +346,8 @@ Module Functions
         process2.StartInfo.RedirectStandardOutput = True
         process2.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
         process2.Start()
-        process2.WaitForExit()
         Dim pout2 As String = process2.StandardOutput.ReadToEnd
+        process2.WaitForExit()
         ' Success is recognised by the word CREATED in mklink's output. Otherwise an empty string
         ' is returned.
         If InStr(UCase(pout2), "CREATED") > 0 Then shadowcopyvolume = MountPoint
@@ -365,9 +371,8 @@ Module Functions
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & strComputer & "\root\cimv2")
         objShadowStorage = objWMIService.Get("Win32_ShadowCopy")
         Dim Result As Integer = objShadowStorage.Create(drive, "ClientAccessible", shadowid)
-        While Result = 1
-            Application.DoEvents()
-        End While
+        ' Any result but 0 means no shadow copy was made, e.g. 1 when access is denied.
+        If Result <> 0 Then ThrowError("Shadow copy of " & drive & " not created, error " & Result)
 
         Return shadowid
 
@@ -420,10 +425,10 @@ Module Functions
     ''' </summary>
     Function VerifyFile(ByVal Source As String, ByVal Target As String, Optional ByVal BufferSize As Long = 1024 * 1024) As Boolean
 
+        Dim ReadStreamA As FileStream, ReadStreamB As FileStream
         Try
 
 
-            Dim ReadStreamA As FileStream, ReadStreamB As FileStream
             Dim ByteBufferA() As Byte, ByteBufferB() As Byte
             Dim BytesReadA As Long, BytesReadB As Long
             Dim TotalBytesRead As Long
@@ -478,6 +483,9 @@ Module Functions
             Return (False)
         Catch ex As Exception
             Return (False)
+        Finally
+            If ReadStreamA IsNot Nothing Then ReadStreamA.Close()
+            If ReadStreamB IsNot Nothing Then ReadStreamB.Close()
         End Try
     End Function
 
@@ -527,6 +535,8 @@ Module Functions
         Catch ex As Exception
             Return ""
 
+        Finally
+            browser.Dispose()
         End Try
     End Function
 
@@ -540,7 +550,7 @@ Module Functions
         Dim aParams As Array = parameters.Split(Chr(13))
         Dim Val As String
         Dim lpos As Integer
-        For lpos = 0 To UBound(aParams, 1) - 1
+        For lpos = 0 To UBound(aParams, 1)
             If InStr(aParams(lpos), parmname & "=") > 0 Then
                 Val = RTrim(LTrim(Replace(Replace(aParams(lpos), parmname & "=", ""), Chr(10), "")))
                 Return Val

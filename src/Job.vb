@@ -67,6 +67,7 @@ Public Class Job
     End Sub
 
     Private Sub ExcludeFolders_Click(sender As Object, e As EventArgs) Handles ExcludeFolders.Click
+        If SourcesGrid.SelectedCells.Count = 0 Then Exit Sub
         SubFolders.JobName = JobName.Text
         SubFolders.SourceName = SourcesGrid.Rows(SourcesGrid.SelectedCells(0).RowIndex).Cells(0).Value
         SubFolders.DestName = SourcesGrid.Rows(SourcesGrid.SelectedCells(0).RowIndex).Cells(1).Value

@@ -213,7 +213,7 @@ Public Class MainForm
                     enablelist = False
                 End If
 
-                If j.name = JobList.Items.Item(JobList.SelectedIndices(0)).Name Then j1 = j
+                If JobList.SelectedIndices.Count > 0 AndAlso j.name = JobList.Items.Item(JobList.SelectedIndices(0)).Name Then j1 = j
             Next
 
             If j1.Status = "Idle" Then
@@ -303,8 +303,10 @@ Public Class MainForm
     Public Sub LoadTrayIcon(ByVal filename As String)
         Dim myicon As System.Drawing.Icon
 
+        Dim previous As System.Drawing.Icon = Me.NotifyIcon1.Icon
         myicon = New System.Drawing.Icon(filename)
         Me.NotifyIcon1.Icon = myicon
+        If previous IsNot Nothing Then previous.Dispose()
     End Sub
 
     ''' <summary>
@@ -464,6 +466,8 @@ Public Class MainForm
                 If j.JobSchedule.Enabled Then ParseSchedule(j)
             Next
         Catch ex As Exception
+            ' ParseSchedule turns the timer back on only when its pass ends normally.
+            TSchedule.Enabled = True
 
         End Try
 

@@ -48,13 +48,11 @@ Public Class ScheduleForm
     End Sub
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        OF1.ShowDialog()
-        FileMon.Text = OF1.FileName
+        If OF1.ShowDialog() = DialogResult.OK Then FileMon.Text = OF1.FileName
     End Sub
 
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
-        FB1.ShowDialog()
-        DirectoryMon.Text = FB1.SelectedPath.ToString
+        If FB1.ShowDialog() = DialogResult.OK Then DirectoryMon.Text = FB1.SelectedPath.ToString
     End Sub
     ''' <summary>
     ''' Only empty fields are checked. All problems go into one message, and any one of them blocks

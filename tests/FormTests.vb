@@ -28,6 +28,9 @@ Public Class FormTests
                         Forms.IncludeEsclude.FilterText.Text = "skip"
                         Forms.IncludeEsclude.Button1.PerformClick()
                         jf.Tab.SelectedTab = jf.Tab1
+                        jf.SourcesGrid.ClearSelection()
+                        jf.ExcludeFolders.PerformClick()
+                        Assert.False(Forms.SubFolders.Visible)
                         jf.SourcesGrid.CurrentCell = jf.SourcesGrid.Rows(0).Cells(0)
                         jf.ExcludeFolders.PerformClick()
                         Dim subs = Forms.SubFolders

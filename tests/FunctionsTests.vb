@@ -15,5 +15,25 @@ Public Class FunctionsTests
         Assert.True(VerifyFile(Path.Combine(dir, "a.txt"), copy, 4))
         Assert.False(VerifyFile(Path.Combine(dir, "a.txt"), Path.Combine(dir, "changed.txt"), 4))
         Assert.False(VerifyFile(Path.Combine(dir, "a.txt"), Path.Combine(dir, "short.txt"), 4))
+        ' Without overwrite an existing target is kept and the copy fails.
+        Assert.False(FastCopy(Path.Combine(dir, "changed.txt"), copy, False))
+        Assert.Equal("0123456789", File.ReadAllText(copy))
+    End Sub
+
+    ''' <summary>
+    ''' A .job or config.ini edited by hand may end without a line break.
+    ''' </summary>
+    <Fact>
+    Public Sub GetParameterReadsTheLastLine()
+        Assert.Equal("D:\bak", GetParameter("Name=a" & vbCrLf & "Dest= D:\bak", "Dest"))
+    End Sub
+
+    ''' <summary>
+    ''' A gzip stream ends with the length of its input, four bytes little-endian.
+    ''' </summary>
+    <Fact>
+    Public Sub ConvertToByteArrayEndsWithTheGzipTrailer()
+        Dim result = ConvertToByteArray(Text.Encoding.ASCII.GetBytes("abc"))
+        Assert.Equal(3, BitConverter.ToInt32(result, result.Length - 4))
     End Sub
 End Class

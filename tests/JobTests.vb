@@ -75,19 +75,22 @@ Public Class JobTests
     End Sub
 
     ''' <summary>
-    ''' a.txt cannot be copied (a folder holds its name), and StopOnErrors ends the job there.
+    ''' a.txt cannot be copied (a folder holds its name), and StopOnErrors ends the job there,
+    ''' before the second pair.
     ''' </summary>
     <Fact>
     Public Sub StopOnErrorsEndsTheJobAtTheFirstError()
         OnNewThread(Sub()
                         Dim src = MakeFolder("a.txt", "a", "sub/b.txt", "b")
                         Dim dst = MakeFolder("a.txt/x", "x")
-                        WriteJob("e", "Backup", src, dst, "IncludeSubFolders=True", "StopOnErrors=True")
+                        Dim src2 = MakeFolder("c.txt", "c"), dst2 = MakeFolder()
+                        WriteJob("e", "Backup", src, dst, "IncludeSubFolders=True", "StopOnErrors=True", "Source2=" & src2, "Destination2=" & dst2)
                         Dim log = Run("e")
                         Assert.Contains("Error copying file " & src & "/a.txt", log)
                         Assert.Contains("Job stopped as requested because of errors.", log)
                         Assert.Contains("Copy errors : 1", log)
                         Assert.False(File.Exists(Path.Combine(dst, "sub/b.txt")))
+                        Assert.Empty(Directory.GetFiles(dst2))
                     End Sub)
     End Sub
 

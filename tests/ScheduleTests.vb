@@ -44,6 +44,19 @@ Public Class ScheduleTests
     End Sub
 
     ''' <summary>
+    ''' An hour typed as 99 fails each pass of its job; the timer goes on for the other jobs.
+    ''' </summary>
+    <Fact>
+    Public Sub AFailingPassLeavesTheTimerRunning()
+        OnNewThread(Sub()
+                        WriteJob("bad", "Backup", "/tmp/a", "/tmp/b", "JobSchedule=True", "EveryDay=True", "StartHour=99")
+                        Dim main = StartBK()
+                        main.TSchedule.Interval = 100
+                        Assert.False(Pump(Function() Not main.TSchedule.Enabled, 1))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Thirty weeks after its start date, off its weekly day, a weekly and hourly job runs every hour.
     ''' </summary>
     <Fact>
