@@ -57,7 +57,7 @@ Partial Public Class BKJob
     ''' The value is 1 for a backup or the forward synchronize pass, and 2 for the reverse pass.
     ''' CopyFolder picks the excluded-subfolder key order from it.
     ''' </summary>
-    Private CurrentOpenFile As Short
+    Private CurrentPass As Short
     Private MainFormRef As MainForm
     Private ShadowPath As String = ""
     Private ShadowCopyEnabled As String = False
@@ -457,7 +457,7 @@ Partial Public Class BKJob
         Progress = 0
         For i = 1 To sources.Count
             If JobType = "Backup" Then
-                CurrentOpenFile = 1
+                CurrentPass = 1
                 CurrentFolderList.Clear()
                 CurrentFolderList.Add(sources(i))
                 If ShadowCopyEnabled Then
@@ -504,10 +504,10 @@ Partial Public Class BKJob
                 End If
             End If
             ' Synchronize runs two passes per pair: source to destination, then destination back
-            ' to source. The second pass sets CurrentOpenFile = 2 so CopyFolder reverses the
+            ' to source. The second pass sets CurrentPass = 2 so CopyFolder reverses the
             ' excluded-subfolder key.
             If JobType = "Synchronize" Then
-                CurrentOpenFile = 1
+                CurrentPass = 1
                 CurrentFolderList.Clear()
                 CurrentFolderList.Add(sources(i))
                 Status = "Synchronizing " & sources(i) & " > " & destinations(i)
@@ -515,7 +515,7 @@ Partial Public Class BKJob
                 ' The destination itself is passed as originalsource. It is therefore skipped
                 ' while scanning and receives the mirrored paths.
                 CopyFolder(sources(i), destinations(i), destinations(i))
-                CurrentOpenFile = 2
+                CurrentPass = 2
                 CurrentFolderList.Clear()
                 CurrentFolderList.Add(destinations(i))
                 Status = "Synchronizing " & destinations(i) & " > " & sources(i)
@@ -572,7 +572,7 @@ Partial Public Class BKJob
                     If (fatt And System.IO.FileAttributes.Temporary) <> System.IO.FileAttributes.Temporary And folder <> originalsource And folder <> ShadowPath Then
                         Status = "Analyzing folder " & folder
                         MainFormRef.UpdateStatus(Me)
-                        Select Case CurrentOpenFile
+                        Select Case CurrentPass
                             Case 1
                                 ' In the forward pass, excluded subfolders are looked up by their
                                 ' full path under the source_destination key.
@@ -619,7 +619,7 @@ Partial Public Class BKJob
                         ' separator are stripped first. A file is skipped if it is hidden and
                         ' hidden files are off, if it matches an exclusion, or if an inclusion
                         ' list exists and it matches none.
-                        If ((FileIO.FileSystem.GetFileInfo(Filename).Attributes And IO.FileAttributes.Hidden) = IO.FileAttributes.Hidden And IncludeHiddenFiles = False) Or ListOpt(ExclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = True Or ListOpt2(InclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = False Then
+                        If ((FileIO.FileSystem.GetFileInfo(Filename).Attributes And IO.FileAttributes.Hidden) = IO.FileAttributes.Hidden And IncludeHiddenFiles = False) Or ListMatches(ExclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = True Or ListMatchesOrEmpty(InclusionREList, Replace(Filename, CurrentFolderList(currentfolder) + IO.Path.DirectorySeparatorChar, "")) = False Then
                             Status = "File " & Filename & " exclude because of filters."
                             MainFormRef.UpdateStatus(Me)
                             Application.DoEvents()
@@ -893,7 +893,7 @@ Partial Public Class BKJob
         End If
     End Sub
     'Checks a value against a filter list, no match when the list is empty
-    Private Function ListOpt(ByVal list As Collection, ByVal value As String)
+    Private Function ListMatches(ByVal list As Collection, ByVal value As String)
         If list.Count = 0 Then
             Return False
         End If
@@ -901,7 +901,7 @@ Partial Public Class BKJob
         Return resp
     End Function
     'Checks a value against a filter list, match when the list is empty
-    Private Function ListOpt2(ByVal list As Collection, ByVal value As String)
+    Private Function ListMatchesOrEmpty(ByVal list As Collection, ByVal value As String)
         If list.Count = 0 Then
             Return True
         End If

@@ -36,7 +36,7 @@ Module Functions
 
     End Function
 
-    Public Function ConvertToByteArray(ByVal source As Byte()) As Byte()
+    Public Function GZipByteArray(ByVal source As Byte()) As Byte()
         Dim result As Byte()
         Dim ms As New MemoryStream
         ' leaveOpen True keeps ms readable after the GZip stream is disposed. Disposing it first
@@ -302,7 +302,7 @@ Module Functions
     ''' <summary>
     ''' Runs zrpos\7zr.exe hidden as: parms "zipfile" "file", and blocks until it exits.
     ''' </summary>
-    Function LinkShadowVolume(ByVal zrpos As String, ByVal file As String, ByVal zipfile As String, ByVal parms As String, ByRef stdoutput As String)
+    Function Run7zr(ByVal zrpos As String, ByVal file As String, ByVal zipfile As String, ByVal parms As String, ByRef stdoutput As String)
 
         Dim process As New Process
         process.StartInfo.FileName = zrpos & "\7zr.exe"

@@ -420,7 +420,7 @@ Public Class MainForm
         End Try
     End Sub
 
-    Private Sub SourceSelection_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnSchedule.Click
+    Private Sub UnSchedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnSchedule.Click
         MsgBox("Available soon.")
     End Sub
 

@@ -32,8 +32,8 @@ Public Class FunctionsTests
     ''' A gzip stream ends with the length of its input, four bytes little-endian.
     ''' </summary>
     <Fact>
-    Public Sub ConvertToByteArrayEndsWithTheGzipTrailer()
-        Dim result = ConvertToByteArray(Text.Encoding.ASCII.GetBytes("abc"))
+    Public Sub GZipByteArrayEndsWithTheGzipTrailer()
+        Dim result = GZipByteArray(Text.Encoding.ASCII.GetBytes("abc"))
         Assert.Equal(3, BitConverter.ToInt32(result, result.Length - 4))
     End Sub
 End Class
