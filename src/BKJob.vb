@@ -157,8 +157,7 @@ Partial Public Class BKJob
             ' The job takes the form's collection itself, keyed by source & "_" & destination.
             ' SaveToFile needs an entry here for every pair.
             Me.SubFolderList = jf.SubFoldersList
-            Dim saved As Boolean = SaveToFile()
-            If saved = True Then
+            If SaveToFile() Then
                 WriteLog("Job " & Name & " Saved")
                 ' The form is closed only after a successful save. Declining to replace an
                 ' existing job leaves it open.
@@ -184,8 +183,7 @@ Partial Public Class BKJob
         ' The prompt appears only when the file exists and Overwrite is False. Answering No
         ' returns False and writes nothing.
         If Dir(filename, FileAttribute.Normal) <> "" And Overwrite = False Then
-            Dim res As Boolean = MsgBox("Job with selected name already exists. Replace it?", MsgBoxStyle.YesNo) = MsgBoxResult.No
-            If res = True Then
+            If MsgBox("Job with selected name already exists. Replace it?", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
                 Return False
             End If
         End If
@@ -414,7 +412,6 @@ Partial Public Class BKJob
         sc.starttimeminute.Text = JobSchedule.StartMinute
     End Sub
     Public Sub SaveFromScheduleForm(ByVal sc As ScheduleForm)
-        Dim saved As Boolean = False
         JobSchedule.Enabled = sc.ScheduleEnabled.Checked
         JobSchedule.AtSpecifiedTime = sc.AtSpecifiedTime.Checked
         JobSchedule.EveryHour = sc.EveryHour.Checked
@@ -432,8 +429,7 @@ Partial Public Class BKJob
         JobSchedule.StartHour = sc.starttimehour.Text
         JobSchedule.StartMinute = sc.starttimeminute.Text
         ' Overwrite is True, so saving a schedule never asks about replacing the job file.
-        saved = SaveToFile(True)
-        If saved = True Then
+        If SaveToFile(True) Then
             WriteLog("Job " & Name & " Saved")
             ' The form is disposed only after SaveToFile returns True.
             sc.Dispose()
@@ -580,7 +576,7 @@ Partial Public Class BKJob
                                     ' The folder is keyed by its path. A folder reached twice
                                     ' makes Add throw; the catch below counts that as a copy error
                                     ' and moves on to the next folder.
-                                    CurrentFolderList.Add(CStr(folder), folder)
+                                    CurrentFolderList.Add(folder, folder)
                                 End If
                             Case 2
                                 ' In the reverse synchronize pass, sourcefolder is the pair's
@@ -588,7 +584,7 @@ Partial Public Class BKJob
                                 ' same entry. The found folder is mapped back to its source-side
                                 ' path, because exclusions are stored as source paths.
                                 If IncludeSubfolders And SubFolderList(destinationfolder & "_" & sourcefolder).contains(Replace(folder, sourcefolder, originalsource, 1, -1, CompareMethod.Binary)) = False Then
-                                    CurrentFolderList.Add(CStr(folder), folder)
+                                    CurrentFolderList.Add(folder, folder)
                                 End If
                         End Select
                     End If
@@ -897,15 +893,13 @@ Partial Public Class BKJob
         If list.Count = 0 Then
             Return False
         End If
-        Dim resp = CheckREList(list, value)
-        Return resp
+        Return CheckREList(list, value)
     End Function
     'Checks a value against a filter list, match when the list is empty
     Private Function ListMatchesOrEmpty(ByVal list As Collection, ByVal value As String)
         If list.Count = 0 Then
             Return True
         End If
-        Dim resp = CheckREList(list, value)
-        Return resp
+        Return CheckREList(list, value)
     End Function
 End Class

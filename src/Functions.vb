@@ -110,8 +110,6 @@ Module Functions
     Public Function FastCopy(ByVal SourceFile As String, ByVal DestFile As String, ByVal overwrite As Boolean, Optional ByVal method As Integer = 1, Optional ByVal shadowpath As String = "") As Boolean
         Dim result As Boolean = False
         Dim identity As System.Security.Principal.WindowsIdentity
-        System.Security.Principal.WindowsIdentity.GetCurrent()
-
         identity = System.Security.Principal.WindowsIdentity.GetCurrent()
         Dim ctx As System.Security.Principal.WindowsImpersonationContext
         ' Every strategy runs inside this context, and Undo after the loop restores the previous
@@ -127,11 +125,9 @@ Module Functions
                         result = True
                         ok = False
                     Case 2
-                        Dim resp As Integer
                         ' overwrite True passes 0, so an existing target is replaced. False passes
                         ' 1, and the call then fails if the target exists.
-                        resp = APICopyFile(TransformPathAPI(SourceFile), TransformPathAPI(DestFile), IIf(overwrite, 0, 1))
-                        If resp = 0 Then Throw New Exception
+                        If Not APICopyFile(TransformPathAPI(SourceFile), TransformPathAPI(DestFile), IIf(overwrite, 0, 1)) Then Throw New Exception
                         result = True
                         ok = False
                     Case 3
@@ -141,9 +137,7 @@ Module Functions
                             ' for the shadow path, so C:\data\a.txt becomes shadowpath &
                             ' "\data\a.txt".
                             SourceFile = Replace(SourceFile, Left(SourceFile, 2), shadowpath)
-                            Dim resp As Integer
-                            resp = APICopyFile(SourceFile, TransformPathAPI(DestFile), IIf(overwrite, 0, 1))
-                            If resp = 0 Then Throw New Exception
+                            If Not APICopyFile(SourceFile, TransformPathAPI(DestFile), IIf(overwrite, 0, 1)) Then Throw New Exception
                             result = True
                             ok = False
                         Else
@@ -287,14 +281,11 @@ Module Functions
         Dim Result As Object = False
         For Each StrTmp In List
             StrTmp = Replace(StrTmp, "*", "(\w*)")
-            Dim pat As String = StrTmp
-            Dim r As Regex = New Regex(pat)
+            Dim r As Regex = New Regex(StrTmp)
             If r.IsMatch(StrToCheck) Then
                 Result = True
-                r = Nothing
                 Exit For
             End If
-            r = Nothing
         Next
         Return Result
     End Function
@@ -367,7 +358,7 @@ Module Functions
         Dim shadowid As String
 
         Dim strComputer = "."
-        Dim objWMIService, objItem, objShadowStorage, objShadow
+        Dim objWMIService, objShadowStorage
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & strComputer & "\root\cimv2")
         objShadowStorage = objWMIService.Get("Win32_ShadowCopy")
         Dim Result As Integer = objShadowStorage.Create(drive, "ClientAccessible", shadowid)
@@ -381,7 +372,7 @@ Module Functions
     Function DeleteShadowCopy(ByVal id As String)
 
         Dim strComputer = "."
-        Dim objWMIService, objItem, objShadowStorage, objShadow
+        Dim objWMIService, objShadowStorage, objShadow
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & strComputer & "\root\cimv2")
         ' Backslashes and single quotes are escaped for the WQL string literal. Every matching
         ' shadow copy is deleted.
@@ -401,7 +392,7 @@ Module Functions
 
         Dim strComputer = "."
         Dim path As String = ""
-        Dim objWMIService, objItem, objShadowStorage, objShadow
+        Dim objWMIService, objShadowStorage, objShadow
         objWMIService = GetObject("winmgmts:{impersonationLevel=impersonate}!\\" & strComputer & "\root\cimv2")
         objShadowStorage = objWMIService.ExecQuery("Select * From Win32_ShadowCopy where id='" & Replace(Replace(shadowId, "\", "\\"), "'", "\'") & "'")
         For Each objShadow In objShadowStorage
@@ -416,8 +407,7 @@ Module Functions
     ''' Always throws and never returns.
     ''' </summary>
     Function ThrowError(ByVal message As String)
-        Dim ex As New Exception(message)
-        Throw ex
+        Throw New Exception(message)
     End Function
     ''' <summary>
     ''' Files of different length fail at once. Otherwise both are read in BufferSize chunks, 1 MB

@@ -267,7 +267,6 @@ Public Class MainForm
     Public Sub LoadImages()
         Dim myicon As System.Drawing.Icon
         Dim filepath As String
-        Dim FSO As New Microsoft.VisualBasic.FileIO.FileSystem
 
         For Each file In FileSystem.GetFiles(ImagesPath)
             If Strings.Right(file.ToUpper, 3) = "PNG" Then
@@ -510,7 +509,7 @@ Public Class MainForm
                     count += 1
                 End While
 
-                Dim scheduledexecution As Date = DateAdd(DateInterval.Month, count, CDate(myschedule.StartDate.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
+                Dim scheduledexecution As Date = DateAdd(DateInterval.Month, count, CDate(myschedule.StartDate.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
 
 
                 ' Fires only when the found slot falls in the current minute and is more than 1
@@ -528,7 +527,7 @@ Public Class MainForm
                     count += 1
                 End While
 
-                Dim scheduledexecution As Date = DateAdd(DateInterval.Day, count * 7, CDate(myschedule.StartDate.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
+                Dim scheduledexecution As Date = DateAdd(DateInterval.Day, count * 7, CDate(myschedule.StartDate.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
 
 
                 If executiontime.Hour = scheduledexecution.Hour And executiontime.Minute = scheduledexecution.Minute And executiontime.Day = scheduledexecution.Day And executiontime.Month = scheduledexecution.Month And executiontime.Year = scheduledexecution.Year And DateDiff(DateInterval.Minute, j.LastScheduledExecution, scheduledexecution) > 1 Then
@@ -542,7 +541,7 @@ Public Class MainForm
                 While DateAdd(DateInterval.Day, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second)) < executiontime
                     count += 1
                 End While
-                Dim scheduledexecution As Date = DateAdd(DateInterval.Day, count, CDate(executiontime.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
+                Dim scheduledexecution As Date = DateAdd(DateInterval.Day, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
 
 
                 ' The daily check compares only hour and minute, not the date.
@@ -556,7 +555,7 @@ Public Class MainForm
                 While DateAdd(DateInterval.Hour, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second)) < executiontime
                     count += 1
                 End While
-                Dim scheduledexecution As Date = DateAdd(DateInterval.Hour, count, CDate(executiontime.ToShortDateString.ToString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
+                Dim scheduledexecution As Date = DateAdd(DateInterval.Hour, count, CDate(executiontime.ToShortDateString & " " & Trim(myschedule.StartHour) & ":" & Trim(myschedule.StartMinute) & ":" & Now.Second))
 
 
                 If executiontime.Hour = scheduledexecution.Hour And executiontime.Minute = scheduledexecution.Minute And DateDiff(DateInterval.Minute, j.LastScheduledExecution, scheduledexecution) > 1 Then
