@@ -60,7 +60,7 @@ Partial Public Class BKJob
     Private CurrentPass As Short
     Private MainFormRef As MainForm
     Private ShadowPath As String = ""
-    Private ShadowCopyEnabled As String = False
+    Private ShadowCopyEnabled As Boolean = False
     ''Create Job Instance
     Public JobSchedule As New Schedule()
 #End Region

@@ -510,7 +510,7 @@ Module Functions
     ''' The browser loads only while messages are pumped, so events are processed until it is no
     ''' longer busy. Returns the page's HTML source, or "" on any exception.
     ''' </summary>
-    Function GetWepPageText(ByVal url As String)
+    Function GetWebPageText(ByVal url As String)
         Dim browser As New Windows.Forms.WebBrowser
         Try
 
@@ -538,12 +538,10 @@ Module Functions
     Function GetParameter(ByVal parameters As String, ByVal parmname As String)
 
         Dim aParams As Array = parameters.Split(Chr(13))
-        Dim Val As String
         Dim lpos As Integer
         For lpos = 0 To UBound(aParams, 1)
             If InStr(aParams(lpos), parmname & "=") > 0 Then
-                Val = RTrim(LTrim(Replace(Replace(aParams(lpos), parmname & "=", ""), Chr(10), "")))
-                Return Val
+                Return RTrim(LTrim(Replace(Replace(aParams(lpos), parmname & "=", ""), Chr(10), "")))
             End If
         Next
         Return Nothing

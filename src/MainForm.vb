@@ -613,7 +613,7 @@ Public Class MainForm
 
             If myschedule.WhenAWebPageChanges Then
                 Dim data As String
-                data = GetWepPageText(myschedule.MonitorWebPage)
+                data = GetWebPageText(myschedule.MonitorWebPage)
 
                 ' The page text is compared with the copy saved in <JobsPath>\<name>.web. An empty
                 ' fetch never triggers a run. The new text is saved after the run and becomes the

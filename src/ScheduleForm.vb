@@ -36,7 +36,7 @@ Public Class ScheduleForm
         If WhenAWebPageChanges.Checked = True Then
             ' The page text is stored under the job's name with a .web extension, replacing any
             ' earlier copy, and it is written before the job itself is saved.
-            FileIO.FileSystem.WriteAllText(MainForm.JobsPath + "\" + myjob.Name + ".web", Functions.GetWepPageText(WebPageMon.Text), False)
+            FileIO.FileSystem.WriteAllText(MainForm.JobsPath + "\" + myjob.Name + ".web", Functions.GetWebPageText(WebPageMon.Text), False)
         End If
 
         myjob.SaveFromScheduleForm(Me)

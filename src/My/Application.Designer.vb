@@ -4,7 +4,7 @@ Option Explicit On
 
 Namespace My
 
-    'The start: BK runs its main form and ends when that form closes.
+    'BK runs its main form and ends when that form closes.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
